@@ -28,7 +28,7 @@ Partial Public Class Principal
     Sub InitData()
         rutaConfig = My.Application.Info.DirectoryPath
         rutaDatos = My.Application.Info.DirectoryPath & "\Datos\"
-        table.Columns.Add("CiecBC3")
+        table.Columns.Add("GaltedorBC3")
         table.Columns.Add("Descripcion")
         table.Columns.Add("PadreCiecBC3")
         table.Columns.Add("Asociar a")
@@ -39,7 +39,7 @@ Partial Public Class Principal
         table.Columns.Add("ApNormativa")
         table.Columns.Add("ApSeguridad")
 
-        tableAux.Columns.Add("CiecBC3")
+        tableAux.Columns.Add("GaltedorBC3")
         tableAux.Columns.Add("PadreCiecBC3")
         tableAux.Columns.Add("Asociar a")
         Dim y$
@@ -61,8 +61,8 @@ Partial Public Class Principal
                 tableAux.Rows.Add(x(0).Trim, x(2).Trim, x(3).Trim)
             End If
         Loop
-        ' Tree nodes are linked by matching PadreCiecBC3 to another row's CiecBC3.
-        TreeList1.KeyFieldName = "CiecBC3"
+        ' Tree nodes are linked by matching PadreCiecBC3 to another row's GaltedorBC3.
+        TreeList1.KeyFieldName = "GaltedorBC3"
         TreeList1.ParentFieldName = "PadreCiecBC3"
         TreeList1.DataSource = table
 

@@ -1,0 +1,18 @@
+Namespace My
+    ' Start: the main form is Principal; the program ends when it closes.
+    Partial Friend Class MyApplication
+        <Global.System.Diagnostics.DebuggerStepThrough()> _
+        Public Sub New()
+            MyBase.New(Global.Microsoft.VisualBasic.ApplicationServices.AuthenticationMode.Windows)
+            Me.IsSingleInstance = False
+            Me.EnableVisualStyles = True
+            Me.SaveMySettingsOnExit = True
+            Me.ShutdownStyle = Global.Microsoft.VisualBasic.ApplicationServices.ShutdownMode.AfterMainFormCloses
+        End Sub
+
+        <Global.System.Diagnostics.DebuggerStepThrough()> _
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = Global.UI.Principal
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,44 @@
+''' <summary>Drives the program as a user does: answers its modal dialogs and waits for them.</summary>
+Module Ayuda
+    ''' <summary>Once a form of type T (with this title, if given) opens, runs the answer on it, from a timer, so modal dialogs are answered too.</summary>
+    Function Responder(Of T As Form)(respuesta As Action(Of T), Optional titulo As String = Nothing) As Func(Of Boolean)
+        Dim hecho = False
+        Dim reloj As New Timer With {.Interval = 50}
+        AddHandler reloj.Tick, Sub()
+                                   Dim abierto = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (titulo Is Nothing OrElse f.Text = titulo))
+                                   If abierto Is Nothing Then Return
+                                   reloj.Stop()
+                                   respuesta(abierto)
+                                   hecho = True
+                               End Sub
+        reloj.Start()
+        Return Function() hecho
+    End Function
+
+    ''' <summary>Clicks the button with this caption in the form.</summary>
+    Sub Pulsar(formulario As Control, texto As String)
+        Botones(formulario).First(Function(b) b.Text = texto).PerformClick()
+    End Sub
+
+    Function Botones(c As Control) As IEnumerable(Of Button)
+        Return c.Controls.OfType(Of Button)().Concat(c.Controls.Cast(Of Control)().SelectMany(Function(h) Botones(h)))
+    End Function
+
+    Sub Esperar(condicion As Func(Of Boolean))
+        Dim limite = DateTime.Now.AddSeconds(20)
+        While Not condicion() AndAlso DateTime.Now < limite
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+        Assert.True(condicion(), "timed out")
+    End Sub
+
+    ''' <summary>Starts the main window as the program does; the key dialog that opens first is cancelled.</summary>
+    Function Arrancar() As Principal
+        Dim claves = Responder(Of Claves)(Sub(f) Pulsar(f, "Cancelar"))
+        Dim principal As New Principal
+        principal.Show()
+        Esperar(claves)
+        Return principal
+    End Function
+End Module
