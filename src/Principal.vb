@@ -71,7 +71,7 @@ Partial Public Class Principal
         Else
             ' Integer division happens before the multiply. For example, 1040 \ 3 = 346, and 346 *
             ' 1.75 = 605.5, which CInt rounds to 606.
-            uicArbolPanel.Height = CInt(System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height \ 3 * 1.75)
+            uicArbolPanel.Height = CInt((System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height \ 3) * 1.75)
         End If
         uicXtraTabControl.SelectedTabPageIndex = 0
     End Sub

@@ -24,6 +24,31 @@ Module Ayuda
         Return c.Controls.OfType(Of Button)().Concat(c.Controls.Cast(Of Control)().SelectMany(Function(h) Botones(h)))
     End Function
 
+    ''' <summary>A left click at this point, through the control's own mouse handling.</summary>
+    Sub Clic(c As Control, punto As Drawing.Point)
+        Invocar(c, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, punto.X, punto.Y, 0))
+    End Sub
+
+    Sub Tecla(c As Control, tecla As Keys)
+        Invocar(c, "OnKeyDown", New KeyEventArgs(tecla))
+    End Sub
+
+    Private Sub Invocar(c As Control, metodo As String, e As EventArgs)
+        c.GetType().GetMethod(metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>Where the tree shows this part (state image, expand button) of this node.</summary>
+    Function Punto(arbol As DevExpress.XtraTreeList.TreeList, codigo As String, parte As DevExpress.XtraTreeList.HitInfoType) As Drawing.Point
+        Dim nodo = arbol.FindNodeByFieldValue("GaltedorBC3", codigo)
+        For y = 1 To arbol.Height Step 3
+            For x = 1 To 80
+                Dim hit = arbol.CalcHitInfo(New Drawing.Point(x, y))
+                If hit.Node Is nodo AndAlso hit.HitInfoType = parte Then Return New Drawing.Point(x, y)
+            Next
+        Next
+        Throw New InvalidOperationException(codigo & " is not shown")
+    End Function
+
     Sub Esperar(condicion As Func(Of Boolean))
         Dim limite = DateTime.Now.AddSeconds(20)
         While Not condicion() AndAlso DateTime.Now < limite

@@ -132,6 +132,16 @@ Namespace DevExpress.XtraEditors
     Public Class XtraForm
         Inherits Form
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel
+        ''' <summary>Maximized also while the window covers its screen's working area, as Mono under X11 reports a maximized window as Normal.</summary>
+        Public Shadows Property WindowState As FormWindowState
+            Get
+                If MyBase.WindowState = FormWindowState.Normal AndAlso Bounds.Contains(Screen.FromControl(Me).WorkingArea) Then Return FormWindowState.Maximized
+                Return MyBase.WindowState
+            End Get
+            Set(value As FormWindowState)
+                MyBase.WindowState = value
+            End Set
+        End Property
     End Class
 
     ''' <summary>A modal message box whose button captions come from Localizer.Active.</summary>
@@ -180,6 +190,15 @@ Namespace DevExpress.XtraEditors
             Properties = New RepositoryItemCheckEdit(Me)
         End Sub
         Public ReadOnly Property Properties As RepositoryItemCheckEdit
+        ''' <summary>Goes through CheckState, so CheckStateChanged follows every change of Checked too.</summary>
+        Public Shadows Property Checked As Boolean
+            Get
+                Return MyBase.Checked
+            End Get
+            Set(value As Boolean)
+                CheckState = If(value, CheckState.Checked, CheckState.Unchecked)
+            End Set
+        End Property
         Public Property EditValue As Object
             Get
                 Return Checked
