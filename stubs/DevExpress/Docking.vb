@@ -83,6 +83,7 @@ Namespace DevExpress.XtraBars.Docking
             For i = 0 To inner.Count - 1
                 inner(i).Arrange()
                 If i < inner.Count - 1 Then
+                    MyBase.Controls.Add(New Splitter With {.Dock = DockStyle.Top})
                     inner(i).SendToBack()
                     inner(i).Dock = DockingStyle.Top
                 Else
