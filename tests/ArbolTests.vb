@@ -1,19 +1,6 @@
 Imports DevExpress.XtraTreeList
 
 Public Class ArbolTests
-    Private Shared Function Nodo(principal As Principal, codigo As String) As Nodes.TreeListNode
-        Return principal.TreeList1.FindNodeByFieldValue("GaltedorBC3", codigo)
-    End Function
-
-    ''' <summary>Checks chapters as a user does: a click on the state image, expanding the parent first where needed.</summary>
-    Private Shared Sub Marcar(principal As Principal, ParamArray codigos As String())
-        For Each codigo In codigos
-            Dim padre = Nodo(principal, codigo).ParentNode
-            If padre IsNot Nothing AndAlso Not padre.Expanded Then Clic(principal.TreeList1, Punto(principal.TreeList1, padre("GaltedorBC3"), HitInfoType.Button))
-            Clic(principal.TreeList1, Punto(principal.TreeList1, codigo, HitInfoType.StateImage))
-        Next
-    End Sub
-
     <Fact>
     Sub J3_ClicEnLaImagenMarcaElCapituloYSusHijos()
         Using principal = Arrancar()

@@ -15,6 +15,23 @@ Module Ayuda
         Return Function() hecho
     End Function
 
+    ''' <summary>Answers the open or save file dialog with this title: types the path and confirms.</summary>
+    Function ElegirArchivo(titulo As String, ruta As String) As Func(Of Boolean)
+        Return Responder(Of Form)(Sub(f)
+                                      f.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = ruta
+                                      Botones(f).First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+                                  End Sub, titulo)
+    End Function
+
+    ''' <summary>Answers the message box with this title by the button with this caption, and keeps its text.</summary>
+    Function Contestar(titulo As String, boton As String, Optional textos As List(Of String) = Nothing) As Func(Of Boolean)
+        Return Responder(Of Form)(Sub(f)
+                                      textos?.Add(f.Controls.OfType(Of Label)().First().Text)
+                                      textos?.AddRange(Botones(f).Select(Function(b) b.Text))
+                                      Pulsar(f, boton)
+                                  End Sub, titulo)
+    End Function
+
     ''' <summary>Clicks the button with this caption in the form.</summary>
     Sub Pulsar(formulario As Control, texto As String)
         Botones(formulario).First(Function(b) b.Text = texto).PerformClick()
@@ -47,6 +64,29 @@ Module Ayuda
             Next
         Next
         Throw New InvalidOperationException(codigo & " is not shown")
+    End Function
+
+    Function Nodo(principal As Principal, codigo As String) As DevExpress.XtraTreeList.Nodes.TreeListNode
+        Return principal.TreeList1.FindNodeByFieldValue("GaltedorBC3", codigo)
+    End Function
+
+    ''' <summary>Checks chapters as a user does: a click on the state image, expanding the parent first where needed.</summary>
+    Sub Marcar(principal As Principal, ParamArray codigos As String())
+        For Each codigo In codigos
+            Dim padre = Nodo(principal, codigo).ParentNode
+            If padre IsNot Nothing AndAlso Not padre.Expanded Then Clic(principal.TreeList1, Punto(principal.TreeList1, padre("GaltedorBC3"), DevExpress.XtraTreeList.HitInfoType.Button))
+            Clic(principal.TreeList1, Punto(principal.TreeList1, codigo, DevExpress.XtraTreeList.HitInfoType.StateImage))
+        Next
+    End Sub
+
+    Function Estado(principal As Principal, codigo As String) As CheckState
+        Return CType(If(Nodo(principal, codigo).Tag, 0), CheckState)
+    End Function
+
+    Function Temporal(nombre As String) As String
+        Dim carpeta = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
+        Directory.CreateDirectory(carpeta)
+        Return Path.Combine(carpeta, nombre)
     End Function
 
     Sub Esperar(condicion As Func(Of Boolean))
