@@ -277,6 +277,7 @@ Namespace DevExpress.XtraEditors
                 Me.Value = Math.Min(Maximum, Math.Max(Minimum, CDec(value)))
             End Set
         End Property
+        Private _validating As Boolean
         ''' <summary>Text set by code is read as a value at once, so it shows clamped and formatted.</summary>
         Public Overrides Property Text As String
             Get
@@ -284,7 +285,10 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(value As String)
                 MyBase.Text = value
+                If _validating Then Return
+                _validating = True
                 ValidateEditText()
+                _validating = False
             End Set
         End Property
     End Class
