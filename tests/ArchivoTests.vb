@@ -95,15 +95,20 @@ Public Class ArchivoTests
         End Using
     End Sub
 
+    ''' <summary>Imports a BC3 file of these records through Importar and its open dialog.</summary>
+    Private Shared Sub Importar(principal As Principal, ParamArray registros As String())
+        Dim ruta = Temporal("obra.bc3")
+        File.WriteAllLines(ruta, registros)
+        Dim dialogo = ElegirArchivo("Importar un documento en formato BC3", ruta)
+        principal.uicImportarButton.PerformClick()
+        Esperar(dialogo)
+    End Sub
+
     <Fact>
     Sub J11_ImportarMarcaLosCapitulosDelBC3()
-        Dim ruta = Temporal("obra.bc3")
-        File.WriteAllLines(ruta, {"~V|SOFT|FIEBDC-3/2016|", "~C|D03H12|m2|Climatizadora|100|", "~C|D13A5|m2|Cubierta|10|",
-                                  "~C|D10X|m2|Enlucido|5|", "~C|D23B|u|Ventana|5|", "~C|D09I1|u|Otros|1|", "~C|E05|u|No D|1|"})
         Using principal = Arrancar()
-            Dim dialogo = ElegirArchivo("Importar un documento en formato BC3", ruta)
-            principal.uicImportarButton.PerformClick()
-            Esperar(dialogo)
+            Importar(principal, "~V|SOFT|FIEBDC-3/2016|", "~C|D03H12|m2|Climatizadora|100|", "~C|D13A5|m2|Cubierta|10|",
+                     "~C|D10X|m2|Enlucido|5|", "~C|D23B|u|Ventana|5|", "~C|D09I1|u|Otros|1|", "~C|E05|u|No D|1|")
             ' By prefix, D03H12 checks D03H and D03; D13A counts as D07K and D09I as DDDD.
             For Each codigo In {"D03H", "D03", "D07K", "D07", "DDDD"}
                 Assert.Equal(CheckState.Checked, Estado(principal, codigo))
@@ -114,12 +119,8 @@ Public Class ArchivoTests
 
     <Fact>
     Sub J11_ReglasEspecialesYAsociaciones()
-        Dim ruta = Temporal("reglas.bc3")
-        File.WriteAllLines(ruta, {"~C|D03I7|u|Caldera|1|", "~C|D10X|m2|Enlucido|5|"})
         Using principal = Arrancar()
-            Dim dialogo = ElegirArchivo("Importar un documento en formato BC3", ruta)
-            principal.uicImportarButton.PerformClick()
-            Esperar(dialogo)
+            Importar(principal, "~C|D03I7|u|Caldera|1|", "~C|D10X|m2|Enlucido|5|")
             ' D03I brings D03C, D03E and D03F, not D03G or D03J; D10 is associated to D35 in Arbol.csv.
             For Each codigo In {"D03I", "D03C", "D03E", "D03F", "D35"}
                 Assert.Equal(CheckState.Checked, Estado(principal, codigo))
@@ -127,11 +128,8 @@ Public Class ArchivoTests
             Assert.Equal(CheckState.Unchecked, Estado(principal, "D03G"))
             Assert.Equal(CheckState.Unchecked, Estado(principal, "D03J"))
         End Using
-        File.WriteAllLines(ruta, {"~C|D03H1|u|Climatizadora|1|", "~C|D24A|u|Puerta|1|"})
         Using principal = Arrancar()
-            Dim dialogo = ElegirArchivo("Importar un documento en formato BC3", ruta)
-            principal.uicImportarButton.PerformClick()
-            Esperar(dialogo)
+            Importar(principal, "~C|D03H1|u|Climatizadora|1|", "~C|D24A|u|Puerta|1|")
             ' D03H brings D03C, D03E, D03F, D03G and D03J; D22 to D25 bring D35.
             For Each codigo In {"D03C", "D03E", "D03F", "D03G", "D03J", "D35"}
                 Assert.Equal(CheckState.Checked, Estado(principal, codigo))

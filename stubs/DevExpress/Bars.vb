@@ -3,9 +3,6 @@
 ' bars as ToolStrips, inside the BarDockControl on their side; each link is a view of its BarItem.
 Imports DevExpress.Utils
 
-Namespace DevExpress.XtraBars.Customization
-End Namespace
-
 Namespace DevExpress.XtraBars
     Public Enum BarDockStyle
         None
