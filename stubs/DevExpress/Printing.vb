@@ -207,12 +207,8 @@ Namespace DevExpress.XtraPrinting
 
     Public Class LinkBase
         Public Property PrintingSystem As PrintingSystem
-        ''' <summary>Lays this link out alone in its printing system's pages.</summary>
+        ''' <summary>The program builds documents only through a CompositeLink, which lays its links out.</summary>
         Public Overridable Sub CreateDocument()
-            Dim builder As New PageBuilder(New XSize(595, 842), New Margins(), Nothing)
-            AddTo(builder, PrintingSystem)
-            builder.Finish()
-            PrintingSystem.Pages = builder.Pages
         End Sub
         Friend Overridable Sub AddTo(builder As PageBuilder, system As PrintingSystem)
         End Sub
