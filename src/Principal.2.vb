@@ -33,13 +33,17 @@ Partial Public Class Principal
         uicVisorRichTextBox.SelectedRtf = descripcion.Rtf
         Select Case Node("GaltedorBC3")
             Case Is = "D00", "RP", "RNT"
-                descripcion.LoadFile(rutaDatos & Node("ApDescripcion").ToString & ".rtf")
-                descripcion.SelectAll()
-                uicVisorRichTextBox.SelectedRtf = descripcion.Rtf
+                If File.Exists(rutaDatos & Node("ApDescripcion").ToString & ".rtf") Then
+                    descripcion.LoadFile(rutaDatos & Node("ApDescripcion").ToString & ".rtf")
+                    descripcion.SelectAll()
+                    uicVisorRichTextBox.SelectedRtf = descripcion.Rtf
+                End If
             Case Is = "SS"
-                descripcion.LoadFile(rutaDatos & Node("ApSeguridad").ToString & ".rtf")
-                descripcion.SelectAll()
-                uicVisorRichTextBox.SelectedRtf = descripcion.Rtf
+                If File.Exists(rutaDatos & Node("ApSeguridad").ToString & ".rtf") Then
+                    descripcion.LoadFile(rutaDatos & Node("ApSeguridad").ToString & ".rtf")
+                    descripcion.SelectAll()
+                    uicVisorRichTextBox.SelectedRtf = descripcion.Rtf
+                End If
             Case Else
                 If uicDescripcionCheck.CheckState = CheckState.Checked AndAlso _
                 Node("ApDescripcion").ToString.Length > 0 AndAlso _
@@ -153,8 +157,9 @@ Partial Public Class Principal
         For Each NodoSeleccionado As TreeListNode In NodosSeleccionados
             If NodoSeleccionado.Id <> 0 Then
                 ' A node's counter goes up by one when it has a previous sibling and restarts at 1
-                ' for a first child. Deeper counters are not cleared when a parent advances; the
-                ' reset comes from the first child having no PrevNode.
+                ' for a first child. The counters of deeper levels are cleared, so the first
+                ' selected child of each chapter counts from 1 even when earlier siblings are left
+                ' out.
                 If Not NodoSeleccionado.PrevNode Is Nothing Then
                     If NodoSeleccionado.PrevNode.Level = NodoSeleccionado.Level Then
                         vrNumeracion(NodoSeleccionado.Level) += 1
@@ -164,6 +169,7 @@ Partial Public Class Principal
                 Else
                     vrNumeracion(NodoSeleccionado.Level) = 1
                 End If
+                Array.Clear(vrNumeracion, NodoSeleccionado.Level + 1, 9 - NodoSeleccionado.Level)
                 numeracion = ""
                 ' Builds the dotted number from the counters of levels 0 up to the node's level.
                 ' In the index each level past 0 prefixes eight more spaces, so counters 3, 1, 2
@@ -236,6 +242,7 @@ Partial Public Class Principal
                 Else
                     vrNumeracion(NodoSeleccionado.Level) = 1
                 End If
+                Array.Clear(vrNumeracion, NodoSeleccionado.Level + 1, 9 - NodoSeleccionado.Level)
                 numeracion = ""
                 For i As Integer = 0 To NodoSeleccionado.Level
                     If i = 0 Then

@@ -58,6 +58,15 @@ Public Class ArbolTests
             Assert.DoesNotContain("Descripcion de", principal.uicVisorRichTextBox.Text)
             Assert.DoesNotContain("Seguridad y salud de", principal.uicVisorRichTextBox.Text)
             Assert.Contains("Ejecucion de cubiertas planas (D07K).", principal.uicVisorRichTextBox.Text)
+            ' A missing part file is skipped: the title alone shows.
+            Dim parte = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Datos", "Normativa.rtf")
+            File.Move(parte, parte & ".aparte")
+            Try
+                principal.TreeList1.FocusedNode = Nodo(principal, "RNT")
+                Assert.Equal("Normativa de aplicacion", principal.uicVisorRichTextBox.Text.Trim())
+            Finally
+                File.Move(parte & ".aparte", parte)
+            End Try
         End Using
     End Sub
 
@@ -115,6 +124,11 @@ Public Class ArbolTests
             Assert.Contains("1 - Instalaciones", lineas)
             Assert.Contains("1.2 - Electricidad", lineas)
             Assert.Contains("2.1 - Cubiertas planas", lineas)
+            ' A chapter whose first child is left out numbers its next one from 1 again.
+            Marcar(principal, "D07K", "D07L")
+            principal.uicXtraTabControl.SelectedTabPageIndex = 0
+            principal.uicXtraTabControl.SelectedTabPageIndex = 1
+            Assert.Contains("2.1 - Cubiertas inclinadas", principal.uicPliegoTecnicoRichTextBox.Text.Split(CChar(vbLf)))
         End Using
     End Sub
 

@@ -58,7 +58,7 @@ Public Class ArchivoTests
             dialogo = ElegirArchivo(Guardar, segunda)
             principal.uicGuardarComo.PerformClick()
             Esperar(dialogo)
-            Assert.Equal("1;1;1;1;1;D07;D07K", File.ReadAllText(segunda))
+            Assert.Equal("1;1;1;1;1;D07;D07K;D07L", File.ReadAllText(segunda))
             Assert.Equal("Proyecto actual: " & segunda, principal.uicNombreProyecto.Caption)
         End Using
     End Sub
