@@ -490,7 +490,8 @@ Partial Public Class Principal
                         archivoB = archivoB.Remove(posPalabrapage, 4)
                         archivoB = archivoB.Insert(posPalabrapage, "\page")
                     End If
-                    SaveTextToFile(archivoB, uicSaveFileDialog.FileName, "")
+                    Dim errorEscritura As String = ""
+                    If Not SaveTextToFile(archivoB, uicSaveFileDialog.FileName, errorEscritura) Then Throw New IOException(errorEscritura)
                     If XtraMessageBox.Show("¿Desea abrir el documento en un editor de textos?", "Abrir documento", System.Windows.Forms.MessageBoxButtons.YesNo, MessageBoxIcon.Information, System.Windows.Forms.MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
                         ' Opens the file with whatever program Windows associates with .rtf.
                         System.Diagnostics.Process.Start(uicSaveFileDialog.FileName)

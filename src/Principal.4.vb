@@ -135,7 +135,8 @@ Partial Public Class Principal
                     pliegoSeguridadS = pliegoSeguridadS.Insert(pos, "\page")
                 End If
 
-                SaveTextToFile(pliegoSeguridadS, uicSaveFileDialog.FileName)
+                Dim errorEscritura As String = ""
+                If Not SaveTextToFile(pliegoSeguridadS, uicSaveFileDialog.FileName, errorEscritura) Then Throw New IOException(errorEscritura)
 
 
                 'Procesamos el diálogo
@@ -417,12 +418,13 @@ Partial Public Class Principal
 
 
     ''' <summary>
-    ''' Returns False instead of throwing when the write fails.
+    ''' Returns False instead of throwing when the write fails, and gives the error's message back
+    ''' in ErrInfo.
     ''' </summary>
     Function SaveTextToFile( _
       ByVal strData As String, _
       ByVal FullPath As String, _
-      Optional ByVal ErrInfo As String = "" _
+      Optional ByRef ErrInfo As String = "" _
        ) As Boolean
         Dim bAns As Boolean = False
         Dim objReader As StreamWriter

@@ -56,6 +56,22 @@ Public Class SalidaTests
             Assert.Contains("\margl1134", rtf)
             Assert.DoesNotContain("\header", rtf)
             Assert.DoesNotContain("\footer", rtf)
+            ' A file held open elsewhere can't be written: the error shows, not the offer to open it.
+            Dim ruta = Temporal("abierto.rtf")
+            Dim abrir = Contestar(AbrirDocumento, "No")
+            Using abierto = File.Open(ruta, FileMode.Create, FileAccess.ReadWrite, FileShare.None)
+                ElegirArchivo("Exportar el pliego de condiciones técnicas", ruta)
+                Contestar("Save", "OK")
+                Dim fallo = Contestar("Error al abrir en Word", "Aceptar")
+                principal.uicPct_Rtf.PerformClick()
+                Esperar(fallo)
+            End Using
+            ' Once it is free, the same export writes it and offers to open it.
+            ElegirArchivo("Exportar el pliego de condiciones técnicas", ruta)
+            Contestar("Save", "OK")
+            principal.uicPct_Rtf.PerformClick()
+            Esperar(abrir)
+            Assert.Contains("\margl1134", File.ReadAllText(ruta))
         End Using
     End Sub
 
