@@ -81,6 +81,8 @@ Partial Public Class Principal
                     uicVisorRichTextBox.SelectedRtf = descripcion.Rtf
                 End If
         End Select
+        descripcion.Font.Dispose()
+        descripcion.Dispose()
     End Sub
 
 #End Region

@@ -117,7 +117,6 @@ Partial Public Class Principal
                 _PliegoGuardado = True
 
             End If
-            TreeList1.EndUpdate()
         Catch ex As Exception
             DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, "Error cargando archivo dpc", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Error, System.Windows.Forms.MessageBoxDefaultButton.Button1)
         Finally
@@ -303,12 +302,10 @@ Partial Public Class Principal
                         Next recorreUltimoDigito
                     End If
                 End While
-                TreeList1.EndUpdate()
             End If
             ' The handler is called even when the dialog was cancelled. It rebuilds nothing unless
             ' _CambioElArbol is set.
             uicXtraTabControl_SelectedPageChanged(Nothing, Nothing)
-            TreeList1.EndUpdate()
         Catch ex As Exception
             DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, "Error cargando archivo dpc", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Error, System.Windows.Forms.MessageBoxDefaultButton.Button1)
         Finally

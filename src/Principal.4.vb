@@ -219,36 +219,36 @@ Partial Public Class Principal
         Dim DigitosControlEntidad As String
         Dim lista As String = ""
 
-        ' This reads the file chosen in uicOpenFileDialog using the system ANSI encoding.
-        Dim myfile As IO.StreamReader = New IO.StreamReader(uicOpenFileDialog.FileName, Encoding.Default)
+        ' This reads the file at Path in the encoding t, and closes it also when a record throws.
+        Using myfile As IO.StreamReader = New IO.StreamReader(Path, t)
 
 
-        While Not myfile.EndOfStream() = True
+            While Not myfile.EndOfStream() = True
 
-            uRegistro = myfile.ReadLine()
+                uRegistro = myfile.ReadLine()
 
-            ' Only records starting with "5680" are used. Each must be at least 98 characters long
-            ' or Substring throws.
-            If uRegistro.StartsWith("5680") Then
-                cFa = uRegistro.Substring(88, 8)
-                ' Two digits at offset 96 are hundredths. For example, "45" adds 0.45.
-                classECfa = uRegistro.Substring(96, 2) / 100   'Clase_Ficha
-                sumCFa += cFa + classECfa
-                Lineas += 1
+                ' Only records starting with "5680" are used. Each must be at least 98 characters long
+                ' or Substring throws.
+                If uRegistro.StartsWith("5680") Then
+                    cFa = uRegistro.Substring(88, 8)
+                    ' Two digits at offset 96 are hundredths. For example, "45" adds 0.45.
+                    classECfa = uRegistro.Substring(96, 2) / 100   'Clase_Ficha
+                    sumCFa += cFa + classECfa
+                    Lineas += 1
 
-                DigitosControlEntidad = DigitoControl(uRegistro.Substring(68, 20))
+                    DigitosControlEntidad = DigitoControl(uRegistro.Substring(68, 20))
 
-                ' Characters 76 and 77 are the stored control digits, at offset 8 of the
-                ' 20-character account that starts at 68.
-                If DigitosControlEntidad <> uRegistro.Substring(76, 2) Then
-                    ' Accounts whose digits do not match are collected, each with a leading ", ".
-                    lista += ", " + uRegistro.Substring(68, 20)
+                    ' Characters 76 and 77 are the stored control digits, at offset 8 of the
+                    ' 20-character account that starts at 68.
+                    If DigitosControlEntidad <> uRegistro.Substring(76, 2) Then
+                        ' Accounts whose digits do not match are collected, each with a leading ", ".
+                        lista += ", " + uRegistro.Substring(68, 20)
+                    End If
+
                 End If
 
-            End If
-
-        End While
-        myfile.Close()
+            End While
+        End Using
 
     End Sub
 
@@ -544,6 +544,10 @@ Partial Public Class Principal
 
         'Exportamos el documento a pdf
         PrintingSystem.ExportToPdf(Destino)
+        For Each enlace In composite.Links
+            If TypeOf enlace Is RichTextBoxLink Then CType(enlace, RichTextBoxLink).RichTextBox.Dispose()
+        Next
+        PrintingSystem.Dispose()
 
     End Sub
 

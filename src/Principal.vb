@@ -61,6 +61,7 @@ Partial Public Class Principal
                 tableAux.Rows.Add(x(0).Trim, x(2).Trim, x(3).Trim)
             End If
         Loop
+        xx.Close()
         ' Tree nodes are linked by matching PadreCiecBC3 to another row's GaltedorBC3.
         TreeList1.KeyFieldName = "GaltedorBC3"
         TreeList1.ParentFieldName = "PadreCiecBC3"
