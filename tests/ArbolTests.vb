@@ -2,7 +2,7 @@ Imports DevExpress.XtraTreeList
 
 Public Class ArbolTests
     <Fact>
-    Sub J3_ClicEnLaImagenMarcaElCapituloYSusHijos()
+    Sub ClicEnLaImagenMarcaElCapituloYSusHijos()
         Using principal = Arrancar()
             Marcar(principal, "D03")
             For Each codigo In {"D03", "D03C", "D03J"}
@@ -14,7 +14,7 @@ Public Class ArbolTests
     End Sub
 
     <Fact>
-    Sub J3_ElPadreQuedaIndeterminadoMientrasUnHijoDifiere()
+    Sub ElPadreQuedaIndeterminadoMientrasUnHijoDifiere()
         Using principal = Arrancar()
             Marcar(principal, "D03", "D03C")
             Assert.Equal(CheckState.Unchecked, CType(Nodo(principal, "D03C").Tag, CheckState))
@@ -34,7 +34,7 @@ Public Class ArbolTests
     End Sub
 
     <Fact>
-    Sub J4_ElApartadoActivoMuestraTituloYPartesMarcadas()
+    Sub ElApartadoActivoMuestraTituloYPartesMarcadas()
         Using principal = Arrancar()
             principal.TreeList1.FocusedNode = Nodo(principal, "D03C")
             Dim texto = principal.uicVisorRichTextBox.Text
@@ -46,7 +46,7 @@ Public Class ArbolTests
     End Sub
 
     <Fact>
-    Sub J4_D00RNTySSMuestranSuParteAunqueSuCasillaEsteDesmarcada()
+    Sub D00RNTySSMuestranSuParteAunqueSuCasillaEsteDesmarcada()
         Using principal = Arrancar()
             principal.uicDescripcionCheck.Checked = False
             principal.uicSeguridadCheck.Checked = False
@@ -71,7 +71,7 @@ Public Class ArbolTests
     End Sub
 
     <Fact>
-    Sub J5_LasCasillasRedibujanYSeguridadOcultaSuPestanaYMenus()
+    Sub LasCasillasRedibujanYSeguridadOcultaSuPestanaYMenus()
         Using principal = Arrancar()
             principal.TreeList1.FocusedNode = Nodo(principal, "D03C")
             principal.uicProductosCheck.Checked = False
@@ -98,7 +98,7 @@ Public Class ArbolTests
     End Function
 
     <Fact>
-    Sub J6_LaPestanaGeneraLosDosPliegos()
+    Sub LaPestanaGeneraLosDosPliegos()
         Using principal = Arrancar()
             Dim pliego = Pliegos(principal, "D00", "D03C", "RNT", "SS")
             Assert.StartsWith("ÍNDICE", pliego(0))
@@ -110,7 +110,7 @@ Public Class ArbolTests
     End Sub
 
     <Fact>
-    Sub J6_IndiceYCapitulosNumerados()
+    Sub IndiceYCapitulosNumerados()
         Using principal = Arrancar()
             Dim texto = Pliegos(principal, "D03C", "D03E", "D07K")(0)
             ' The index: level 0 after three spaces, each deeper level eight spaces more.
@@ -133,7 +133,7 @@ Public Class ArbolTests
     End Sub
 
     <Fact>
-    Sub J6_DvaAAmbosRSoloAlTecnicoYSSoloAlDeSeguridad()
+    Sub DvaAAmbosRSoloAlTecnicoYSSoloAlDeSeguridad()
         Using principal = Arrancar()
             Dim pliego = Pliegos(principal, "D07K", "RNT", "SS")
             Assert.Contains("Cubiertas planas", pliego(0))
@@ -148,7 +148,7 @@ Public Class ArbolTests
     End Sub
 
     <Fact>
-    Sub J6_UnaParteQueFaltaAvisaYElRestoEntra()
+    Sub UnaParteQueFaltaAvisaYElRestoEntra()
         Dim parte = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Datos", "D03C-PR.rtf")
         File.Move(parte, parte & ".aparte")
         Try
@@ -171,7 +171,7 @@ Public Class ArbolTests
     End Sub
 
     <Fact>
-    Sub J21_ElTamanoDeLosPanelesSeGuardaAlCerrarYSeRecupera()
+    Sub ElTamanoDeLosPanelesSeGuardaAlCerrarYSeRecupera()
         Dim disposicion = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "LayoutPliegos.xml")
         Try
             Using principal = Arrancar()

@@ -4,7 +4,7 @@ Public Class ArchivoTests
     Private Const SinGuardar = "Documento actual sin guardar"
 
     <Fact>
-    Sub J7_NuevoDejaElArbolYLosPliegosVacios()
+    Sub NuevoDejaElArbolYLosPliegosVacios()
         Using principal = Arrancar()
             Marcar(principal, "D03C")
             principal.uicXtraTabControl.SelectedTabPageIndex = 1
@@ -19,7 +19,7 @@ Public Class ArchivoTests
     End Sub
 
     <Fact>
-    Sub J8_GuardarPideRutaLaPrimeraVezYLuegoSobrescribe()
+    Sub GuardarPideRutaLaPrimeraVezYLuegoSobrescribe()
         Dim ruta = Temporal("obra.dpc")
         Using principal = Arrancar()
             Marcar(principal, "D03C", "RNT")
@@ -36,7 +36,7 @@ Public Class ArchivoTests
     End Sub
 
     <Fact>
-    Sub J8_SinNadaMarcadoSoloAvisa()
+    Sub SinNadaMarcadoSoloAvisa()
         Using principal = Arrancar()
             Dim textos As New List(Of String)
             Dim aviso = Contestar("Guardar documento de pliego galtedor", "Aceptar", textos)
@@ -48,7 +48,7 @@ Public Class ArchivoTests
     End Sub
 
     <Fact>
-    Sub J9_GuardarComoPideSiempreLaRuta()
+    Sub GuardarComoPideSiempreLaRuta()
         Dim primera = Temporal("a.dpc"), segunda = Temporal("b.dpc")
         Using principal = Arrancar()
             Marcar(principal, "D07")
@@ -64,7 +64,7 @@ Public Class ArchivoTests
     End Sub
 
     <Fact>
-    Sub J10_AbrirRestauraCasillasYCapitulos()
+    Sub AbrirRestauraCasillasYCapitulos()
         Dim ruta = Temporal("obra.dpc")
         File.WriteAllText(ruta, "1;0;1;0;1;D03C;RNT")
         Using principal = Arrancar()
@@ -84,7 +84,7 @@ Public Class ArchivoTests
     End Sub
 
     <Fact>
-    Sub J10_UnArchivoQueNoEsDpcDaError()
+    Sub UnArchivoQueNoEsDpcDaError()
         Dim ruta = Temporal("otro.dpc")
         File.WriteAllText(ruta, "esto no es un proyecto")
         Using principal = Arrancar()
@@ -105,7 +105,7 @@ Public Class ArchivoTests
     End Sub
 
     <Fact>
-    Sub J11_ImportarMarcaLosCapitulosDelBC3()
+    Sub ImportarMarcaLosCapitulosDelBC3()
         Using principal = Arrancar()
             Importar(principal, "~V|SOFT|FIEBDC-3/2016|", "~C|D03H12|m2|Climatizadora|100|", "~C|D13A5|m2|Cubierta|10|",
                      "~C|D10X|m2|Enlucido|5|", "~C|D23B|u|Ventana|5|", "~C|D09I1|u|Otros|1|", "~C|E05|u|No D|1|")
@@ -118,7 +118,7 @@ Public Class ArchivoTests
     End Sub
 
     <Fact>
-    Sub J11_ReglasEspecialesYAsociaciones()
+    Sub ReglasEspecialesYAsociaciones()
         Using principal = Arrancar()
             Importar(principal, "~C|D03I7|u|Caldera|1|", "~C|D10X|m2|Enlucido|5|")
             ' D03I brings D03C, D03E and D03F, not D03G or D03J; D10 is associated to D35 in Arbol.csv.
@@ -139,7 +139,7 @@ Public Class ArchivoTests
     End Sub
 
     <Fact>
-    Sub J12_LaPreguntaDeTrabajoSinGuardarEnEspanol()
+    Sub LaPreguntaDeTrabajoSinGuardarEnEspanol()
         Dim ruta = Temporal("guardado.dpc")
         Using principal = Arrancar()
             Marcar(principal, "D22")

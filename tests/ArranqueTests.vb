@@ -1,6 +1,6 @@
 Public Class ArranqueTests
     <Fact>
-    Sub J1_LaVentanaCargaElArbolYMuestraElPrimerApartado()
+    Sub LaVentanaCargaElArbolYMuestraElPrimerApartado()
         Using principal = Arrancar()
             Dim arbol = principal.TreeList1
             Assert.Equal(9, arbol.Nodes.Count)
@@ -12,7 +12,7 @@ Public Class ArranqueTests
     End Sub
 
     <Fact>
-    Sub J1_LasFilasAsociadasNoSonNodosYLosHijosCuelganDeSuPadre()
+    Sub LasFilasAsociadasNoSonNodosYLosHijosCuelganDeSuPadre()
         Using principal = Arrancar()
             Dim arbol = principal.TreeList1
             Assert.Null(arbol.FindNodeByFieldValue("GaltedorBC3", "D10"))
@@ -24,7 +24,7 @@ Public Class ArranqueTests
     End Sub
 
     <Fact>
-    Sub J2_LaClaveSeRechazaYNoSeGuarda()
+    Sub LaClaveSeRechazaYNoSeGuarda()
         Using claves As New Claves("123456", "")
             claves.Show()
             claves.uicClave.Text = "ABCD-1234"
@@ -42,7 +42,7 @@ Public Class ArranqueTests
     End Sub
 
     <Fact>
-    Sub J20_AcercaDeAbreElDialogo()
+    Sub AcercaDeAbreElDialogo()
         Using principal = Arrancar()
             Dim acerca = Responder(Of Splash)(Sub(f) Pulsar(f, "Aceptar"))
             principal.uicAcercaDe.PerformClick()

@@ -31,7 +31,7 @@ Public Class SalidaTests
     End Function
 
     <Fact>
-    Sub J13_ExportarRtfCondicionesTecnicas()
+    Sub ExportarRtfCondicionesTecnicas()
         ConPreferencias("Edificación", "Pie", Sub()
             Using principal = Arrancar()
                 Marcar(principal, "D03C")
@@ -46,7 +46,7 @@ Public Class SalidaTests
     End Sub
 
     <Fact>
-    Sub J13_SinCabeceraNiPieNoSeAnadenYSinCapitulosSoloAvisa()
+    Sub SinCabeceraNiPieNoSeAnadenYSinCapitulosSoloAvisa()
         Using principal = Arrancar()
             Dim aviso = Contestar("Exportar documento", "Aceptar")
             principal.uicPct_Rtf.PerformClick()
@@ -76,7 +76,7 @@ Public Class SalidaTests
     End Sub
 
     <Fact>
-    Sub J14_ExportarRtfSeguridadYSalud()
+    Sub ExportarRtfSeguridadYSalud()
         ConPreferencias("Obra", "", Sub()
             Using principal = Arrancar()
                 Marcar(principal, "D03C", "SS")
@@ -91,7 +91,7 @@ Public Class SalidaTests
     End Sub
 
     <Fact>
-    Sub J15_ExportarPdfCondicionesTecnicas()
+    Sub ExportarPdfCondicionesTecnicas()
         ConPreferencias("Obra nueva", "Estudio", Sub()
             Using principal = Arrancar()
                 Marcar(principal, "D03", "D07")
@@ -111,7 +111,7 @@ Public Class SalidaTests
     End Sub
 
     <Fact>
-    Sub J16_ExportarPdfSeguridadYSalud()
+    Sub ExportarPdfSeguridadYSalud()
         Using principal = Arrancar()
             Marcar(principal, "D07K", "SS")
             Dim texto = TextoPdf(Exportar(principal, principal.uicPcs_Pdf, "Exportar el pliego de seguridad y salud, puede tardar varios segundos...", "ss.pdf"))
@@ -134,7 +134,7 @@ Public Class SalidaTests
     End Function
 
     <Fact>
-    Sub J17_ImprimirCondicionesTecnicasAbreLaVistaPrevia()
+    Sub ImprimirCondicionesTecnicasAbreLaVistaPrevia()
         Using principal = Arrancar()
             Marcar(principal, "D03", "D07")
             Dim textos = Vista(principal, principal.uicImprimirCondicionesTecnicas)
@@ -143,7 +143,7 @@ Public Class SalidaTests
     End Sub
 
     <Fact>
-    Sub J18_ImprimirSeguridadAbreLaVistaPrevia()
+    Sub ImprimirSeguridadAbreLaVistaPrevia()
         Using principal = Arrancar()
             Marcar(principal, "SS")
             Dim textos = Vista(principal, principal.uicImprimirSeguridad)
@@ -153,7 +153,7 @@ Public Class SalidaTests
     End Sub
 
     <Fact>
-    Sub J19_PreferenciasAceptarGuardaYCancelarNo()
+    Sub PreferenciasAceptarGuardaYCancelarNo()
         Using principal = Arrancar()
             Dim leidos As String() = Nothing
             Dim preferencias = Responder(Of Preferencias)(Sub(f)
@@ -194,7 +194,7 @@ Public Class SalidaTests
     End Sub
 
     <Fact>
-    Sub J22_DigitoControlDeUnaCuenta()
+    Sub DigitoControlDeUnaCuenta()
         Using principal As New Principal
             Assert.Equal("45", principal.DigitoControl("21000418450200051332"))
             ' A remainder of 1 gives 10, written 1; a remainder of 0 gives 11, written 0.
