@@ -60,7 +60,7 @@ Partial Public Class Principal
     End Sub
 
     Private Sub uicAbrirButton_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles uicAbrirButton.ItemClick
-        Dim GaltedorBC3 As Integer
+        Dim indice As Integer
         Dim linea As String
         Dim row As TreeListNode
         Dim myStream As StreamReader
@@ -106,10 +106,10 @@ Partial Public Class Principal
                 TreeList1.DataSource = table
                 TreeList1.BeginUpdate()
 
-                For GaltedorBC3 = 5 To partes.GetUpperBound(0)
-                    row = TreeList1.FindNodeByFieldValue("GaltedorBC3", partes(GaltedorBC3))
-                    SetCheckedNodeB(row)
-                Next GaltedorBC3
+                For indice = 5 To partes.GetUpperBound(0)
+                    row = TreeList1.FindNodeByFieldValue("GaltedorBC3", partes(indice))
+                    SetCheckedSingleNode(row)
+                Next indice
                 TreeList1.EndUpdate()
                 ' The handler uses neither sender nor e, so calling it directly with Nothing
                 ' rebuilds the specifications for the current tab if the tree changed.
@@ -271,7 +271,7 @@ Partial Public Class Principal
 
                             End If
                             If row IsNot Nothing Then
-                                SetCheckedNodeB(row)
+                                SetCheckedSingleNode(row)
                             Else
                                 ' Quotes are doubled because DataTable.Select parses this as a
                                 ' filter expression; a lone quote in a code would end the literal.
@@ -286,13 +286,13 @@ Partial Public Class Principal
                                     row = TreeList1.FindNodeByFieldValue("GaltedorBC3", dRows(0).Item("Asociar a"))
                                     ' A node with a parent is only checked if its Tag is not
                                     ' already Checked. A root node always goes through
-                                    ' SetCheckedNodeB.
+                                    ' SetCheckedSingleNode.
                                     If (row.ParentNode IsNot Nothing) Then
                                         If (row.Tag <> CheckState.Checked) Then
                                             SetCheckedNode(row)
                                         End If
                                     Else
-                                        SetCheckedNodeB(row)
+                                        SetCheckedSingleNode(row)
                                     End If
                                     Exit For
                                 End If
@@ -392,10 +392,10 @@ Partial Public Class Principal
     End Sub
 
     Private Sub uicPct_Rtf_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles uicPct_Rtf.ItemClick
-        Dim archivoB As String
+        Dim pliegoTecnicoS As String
         Dim procesarNodo As New ProcesarNodo
         Dim rich As New RichTextBox
-        Dim contador As Integer
+        Dim fin As Integer
         Dim posPalabrapage As Object
         Dim cabeceraRtf As String = ""
         Dim pieRtf As String = ""
@@ -434,7 +434,7 @@ Partial Public Class Principal
         If (procesarNodo.NodosSeleccionados.Count = 0) Then
             XtraMessageBox.Show("No ha seleccionado ningún elemento del árbol de capítulos.", "Exportar documento", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Information, System.Windows.Forms.MessageBoxDefaultButton.Button1)
         Else
-            archivoB = (uifGeneradpc(procesarNodo.NodosSeleccionados))
+            pliegoTecnicoS = (uifGeneradpc(procesarNodo.NodosSeleccionados))
             uicSaveFileDialog.Title = "Exportar el pliego de condiciones técnicas"
             uicSaveFileDialog.Filter = "Documento en formato RTF|*.rtf"
             uicSaveFileDialog.RestoreDirectory = True
@@ -447,19 +447,19 @@ Partial Public Class Principal
             Me.Cursor = Cursors.WaitCursor
             Try
                 If (uicSaveFileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
-                    contador = uicPliegoTecnicoRichTextBox.Rtf.IndexOf("}}")
-                    If contador > 0 Then
-                        Dim insertacabecera As String = ""
+                    fin = uicPliegoTecnicoRichTextBox.Rtf.IndexOf("}}")
+                    If fin > 0 Then
+                        Dim cadMargenes As String = ""
                         ' RTF margins are in twips, and 567 twips make one centimetre. A setting
                         ' of 2 gives \margl1134.
-                        insertacabecera = "\margl" & Convert.ToInt32(My.Settings.MargenIzquierdo * 567) _
+                        cadMargenes = "\margl" & Convert.ToInt32(My.Settings.MargenIzquierdo * 567) _
                                         & "\margr" & Convert.ToInt32(My.Settings.MargenDerecho * 567) _
                                         & "\margb" & Convert.ToInt32(My.Settings.MargenInferior * 567) _
                                         & "\margt" & Convert.ToInt32(My.Settings.MargenSuperior * 567)
                         ' Margin controls go in right after the first "}}" of the RichTextBox
                         ' output, ahead of the body text. If "}}" is missing or at index 0, the
                         ' text from uifGeneradpc is exported unchanged.
-                        archivoB = uicPliegoTecnicoRichTextBox.Rtf.Substring(0, contador + 2) + insertacabecera + uicPliegoTecnicoRichTextBox.Rtf.Substring(contador + 2)
+                        pliegoTecnicoS = uicPliegoTecnicoRichTextBox.Rtf.Substring(0, fin + 2) + cadMargenes + uicPliegoTecnicoRichTextBox.Rtf.Substring(fin + 2)
                     End If
                     ' The header and footer are added only when the saved setting is non-empty.
                     ' The length is tested on the raw setting, and the escaped copy is inserted.
@@ -471,24 +471,24 @@ Partial Public Class Principal
                         ' The header group goes one character before the last "}" (ChrW(&H7D)),
                         ' which is inside the document group. The footer uses the same anchor
                         ' afterwards, so it lands after the header.
-                        archivoB = archivoB.Insert(archivoB.LastIndexOf(ChrW(&H7D)) - 1, cabeceraRtf)
+                        pliegoTecnicoS = pliegoTecnicoS.Insert(pliegoTecnicoS.LastIndexOf(ChrW(&H7D)) - 1, cabeceraRtf)
                     End If
                     If My.MySettings.Default.PieDePagina.Length > 0 Then
                         pieRtf = "{\footer \pard\tx9972\tqr \par\fs18 " _
                         + piePaginaImpresion + " \tab\chpgn \par}"
-                        archivoB = archivoB.Insert(archivoB.LastIndexOf(ChrW(&H7D)) - 1, pieRtf)
+                        pliegoTecnicoS = pliegoTecnicoS.Insert(pliegoTecnicoS.LastIndexOf(ChrW(&H7D)) - 1, pieRtf)
                     End If
                     ' Only the first page break survives. Every "\page" becomes "\par", and then
                     ' the four characters of "\par" at the first recorded position are swapped
                     ' back. Text before that position does not move, so the index stays valid.
-                    posPalabrapage = archivoB.IndexOf("\page")
-                    archivoB = archivoB.Replace("\page", "\par")
+                    posPalabrapage = pliegoTecnicoS.IndexOf("\page")
+                    pliegoTecnicoS = pliegoTecnicoS.Replace("\page", "\par")
                     If posPalabrapage > -1 Then
-                        archivoB = archivoB.Remove(posPalabrapage, 4)
-                        archivoB = archivoB.Insert(posPalabrapage, "\page")
+                        pliegoTecnicoS = pliegoTecnicoS.Remove(posPalabrapage, 4)
+                        pliegoTecnicoS = pliegoTecnicoS.Insert(posPalabrapage, "\page")
                     End If
                     Dim errorEscritura As String = ""
-                    If Not SaveTextToFile(archivoB, uicSaveFileDialog.FileName, errorEscritura) Then Throw New IOException(errorEscritura)
+                    If Not SaveTextToFile(pliegoTecnicoS, uicSaveFileDialog.FileName, errorEscritura) Then Throw New IOException(errorEscritura)
                     If XtraMessageBox.Show("¿Desea abrir el documento en un editor de textos?", "Abrir documento", System.Windows.Forms.MessageBoxButtons.YesNo, MessageBoxIcon.Information, System.Windows.Forms.MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
                         ' Opens the file with whatever program Windows associates with .rtf.
                         System.Diagnostics.Process.Start(uicSaveFileDialog.FileName)

@@ -171,8 +171,8 @@ Partial Public Class Principal
 
 
     Private Sub uicAcercaDe_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uicAcercaDe.ItemClick
-        Dim resp As New Splash
-        resp.ShowDialog()
+        Dim acercaDe As New Splash
+        acercaDe.ShowDialog()
     End Sub
 
     Private Sub uicSeguridadCheck_CheckStateChanged(sender As Object, e As System.EventArgs) Handles uicSeguridadCheck.CheckStateChanged
@@ -427,13 +427,13 @@ Partial Public Class Principal
       Optional ByRef ErrInfo As String = "" _
        ) As Boolean
         Dim bAns As Boolean = False
-        Dim objReader As StreamWriter
+        Dim objWriter As StreamWriter
         Dim nombreDel As String = ""
         Try
 
-            objReader = New StreamWriter(FullPath)
-            objReader.Write(strData)
-            objReader.Close()
+            objWriter = New StreamWriter(FullPath)
+            objWriter.Write(strData)
+            objWriter.Close()
             bAns = True
         Catch Ex As Exception
             ErrInfo = Ex.Message
@@ -466,13 +466,13 @@ Partial Public Class Principal
 
 
         ' Split the string.
-        Dim splitNumberTexts() As [String] = Split(rtfText, page_separator, -1, CompareMethod.Text)
+        Dim pageTexts() As [String] = Split(rtfText, page_separator, -1, CompareMethod.Text)
 
 
         'inserto la negrita al comienzo de cada página
-        For i = 1 To splitNumberTexts.GetUpperBound(0)
+        For i = 1 To pageTexts.GetUpperBound(0)
             ' Every piece after the first starts in bold.
-            splitNumberTexts(i) = "\b" & splitNumberTexts(i)
+            pageTexts(i) = "\b" & pageTexts(i)
         Next
 
         cab = rtfText.Substring(0, rtfText.IndexOf("}}") + 2)
@@ -493,16 +493,16 @@ Partial Public Class Principal
         b = New RichTextBox
 
         Link1.RichTextBox = b
-        Link1.RichTextBox.SelectedRtf = cab & splitNumberTexts(0)
+        Link1.RichTextBox.SelectedRtf = cab & pageTexts(0)
         composite.Links.Add(Link1)
         ' The page-break link follows only the first piece.
         composite.Links.Add(NewpageLink)
-        For i = 1 To splitNumberTexts.GetUpperBound(0)
+        For i = 1 To pageTexts.GetUpperBound(0)
 
             Link1 = New RichTextBoxLink()
             b = New RichTextBox
             Link1.RichTextBox = b
-            Link1.RichTextBox.SelectedRtf = cab & splitNumberTexts(i)
+            Link1.RichTextBox.SelectedRtf = cab & pageTexts(i)
             composite.Links.Add(Link1)
         Next
 

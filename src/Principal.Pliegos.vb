@@ -424,14 +424,14 @@ Partial Public Class Principal
     Private Sub uicGuardarButton_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles uicGuardarButton.ItemClick
         Dim ElementosSeleccionados As New ProcesarNodo
         Dim archivo As StreamWriter = Nothing
-        Dim Pceta As String
+        Dim contenidoDpc As String
         Me.Cursor = Cursors.WaitCursor
         TreeList1.NodesIterator.DoLocalOperation(ElementosSeleccionados, TreeList1.Nodes)
         If ElementosSeleccionados.NodosSeleccionados.Count = 0 Then
             Me.Cursor = Cursors.Default
             XtraMessageBox.Show("No ha seleccionado ningún elemento del árbol de capítulos.", "Guardar documento de pliego galtedor", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         Else
-            Pceta = uifGeneradpc(ElementosSeleccionados.NodosSeleccionados)
+            contenidoDpc = uifGeneradpc(ElementosSeleccionados.NodosSeleccionados)
 
             If _nombreProyecto.Length = 0 Then
                 uicSaveFileDialog.Title = "Guardar documento de pliego Galtedor"
@@ -457,7 +457,7 @@ Partial Public Class Principal
             Else
                 archivo = New StreamWriter(_nombreProyecto, False, System.Text.Encoding.Default)
             End If
-            archivo.Write(Pceta)
+            archivo.Write(contenidoDpc)
             archivo.Close()
             ' Only set after the write completes.
             _PliegoGuardado = True

@@ -21,7 +21,7 @@ Partial Public Class Principal
             If uifGuardarTrabajo() = System.Windows.Forms.DialogResult.Cancel Then e.Cancel = True
         End If
     End Sub
-    Private Sub XtraForm1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub Principal_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         PreviewLocalizer.Active = New LocalizacionXtraPrinting
         Call InitData()
     End Sub
@@ -42,26 +42,26 @@ Partial Public Class Principal
         tableAux.Columns.Add("GaltedorBC3")
         tableAux.Columns.Add("PadreCiecBC3")
         tableAux.Columns.Add("Asociar a")
-        Dim y$
+        Dim linea$
         ' The file is read with the system ANSI code page. The first line is read and dropped as a
         ' header.
-        Dim xx As New System.IO.StreamReader(rutaConfig & "\Arbol.csv", System.Text.Encoding.Default)
-        y = xx.ReadLine
-        Do While Not xx.Peek = -1
-            y = xx.ReadLine
+        Dim lectorArbol As New System.IO.StreamReader(rutaConfig & "\Arbol.csv", System.Text.Encoding.Default)
+        linea = lectorArbol.ReadLine
+        Do While Not lectorArbol.Peek = -1
+            linea = lectorArbol.ReadLine
             ' Every line needs at least ten ';'-separated fields, because fields 0 to 9 are
             ' indexed.
-            Dim x() = y.Split(";"c)
+            Dim partes() = linea.Split(";"c)
             ' Rows with an empty "Asociar a" field become tree nodes. Rows with a value there only
             ' go to tableAux, which keeps code, parent and association.
-            If x(3).Length = 0 Then
+            If partes(3).Length = 0 Then
                 ' The description field is the one field not trimmed.
-                table.Rows.Add(x(0).Trim, x(1), x(2).Trim, x(3).Trim, x(4).Trim, x(5).Trim, x(6).Trim, x(7).Trim, x(8).Trim, x(9).Trim)
+                table.Rows.Add(partes(0).Trim, partes(1), partes(2).Trim, partes(3).Trim, partes(4).Trim, partes(5).Trim, partes(6).Trim, partes(7).Trim, partes(8).Trim, partes(9).Trim)
             Else
-                tableAux.Rows.Add(x(0).Trim, x(2).Trim, x(3).Trim)
+                tableAux.Rows.Add(partes(0).Trim, partes(2).Trim, partes(3).Trim)
             End If
         Loop
-        xx.Close()
+        lectorArbol.Close()
         ' Tree nodes are linked by matching PadreCiecBC3 to another row's GaltedorBC3.
         TreeList1.KeyFieldName = "GaltedorBC3"
         TreeList1.ParentFieldName = "PadreCiecBC3"
@@ -96,7 +96,7 @@ Partial Public Class Principal
         ' Any toggle marks the work as unsaved, which triggers the save prompt on close.
         _PliegoGuardado = Not _CambioElArbol
     End Sub
-    Private Sub SetCheckedNodeB(node As DevExpress.XtraTreeList.Nodes.TreeListNode)
+    Private Sub SetCheckedSingleNode(node As DevExpress.XtraTreeList.Nodes.TreeListNode)
         ' The current state is read and then overwritten. This always checks only this node, with
         ' no cascade to children or parents.
         Dim check As CheckState = GetCheckState(node.Tag)
@@ -122,22 +122,22 @@ Partial Public Class Principal
     End Sub
     Private Sub SetCheckedParentNodes(node As DevExpress.XtraTreeList.Nodes.TreeListNode, check As CheckState)
         If node.ParentNode IsNot Nothing Then
-            Dim b As Boolean = False
-            Dim c As CheckState
+            Dim differs As Boolean = False
+            Dim siblingState As CheckState
             ' A sibling with no Tag counts as Unchecked. The parent becomes Indeterminate as soon
             ' as one sibling differs from check.
             For i As Integer = 0 To node.ParentNode.Nodes.Count - 1
                 If node.ParentNode.Nodes(i).Tag Is Nothing Then
-                    c = CheckState.Unchecked
+                    siblingState = CheckState.Unchecked
                 Else
-                    c = CType(node.ParentNode.Nodes(i).Tag, CheckState)
+                    siblingState = CType(node.ParentNode.Nodes(i).Tag, CheckState)
                 End If
-                If Not check.Equals(c) Then
-                    b = Not b
+                If Not check.Equals(siblingState) Then
+                    differs = Not differs
                     Exit For
                 End If
             Next i
-            If b Then node.ParentNode.Tag = CheckState.Indeterminate Else node.ParentNode.Tag = check
+            If differs Then node.ParentNode.Tag = CheckState.Indeterminate Else node.ParentNode.Tag = check
             ' This walks up to the root, comparing each level's children against the same check
             ' value.
             SetCheckedParentNodes(node.ParentNode, check)
