@@ -89,10 +89,10 @@ Partial Public Class Principal
                 uicNombreProyecto.Caption = "Proyecto actual: " + _nombreProyecto
                 myStream = New StreamReader(uicOpenFileDialog.FileName, System.Text.Encoding.Default)
                 linea = myStream.ReadToEnd()
-                ' The .dpc file is one ";"-separated line (Chr(59)). The first five fields are the
+                ' The .dpc file is one ";"-separated line. The first five fields are the
                 ' states of the five section checkboxes, and every later field is a GaltedorBC3
                 ' code to check. A non-numeric state makes CInt throw, and the Catch reports it.
-                partes = linea.Split(Chr(59))
+                partes = linea.Split(";"c)
                 myStream.Close()
                 ' CheckState values: 0 is Unchecked, 1 is Checked, 2 is Indeterminate.
                 uicDescripcionCheck.CheckState = CInt(partes(0))
@@ -152,8 +152,6 @@ Partial Public Class Principal
         Dim myStream As StreamReader
         Dim partes As String()
         Dim linea As String = ""
-        Dim textoVacio As Boolean
-        Dim GaltedorBC3Asociado As String
         Dim recorreUltimoDigito As Integer
         Dim custWhere As String
         Dim dRows() As DataRow
@@ -184,9 +182,9 @@ Partial Public Class Principal
                 While Not myStream.EndOfStream
                     linea = myStream.ReadLine()
                     ' Only BC3 concept records whose code starts with D are used. Fields are split
-                    ' on "|" (Chr(124)), and partes(1) is the concept code.
+                    ' on "|", and partes(1) is the concept code.
                     If linea.StartsWith("~C|D") Then
-                        partes = linea.Split(Chr(124))
+                        partes = linea.Split("|"c)
 
                         ' The whole code is replaced, not just its prefix. The prefix search below
                         ' therefore only sees "D07K" or "DDDD" for these concepts.
@@ -203,7 +201,6 @@ Partial Public Class Principal
                     End If
                 End While
                 myStream.Close()
-                textoVacio = False
                 buclePulsEnArbol = listaGaltedorBC3.GetEnumerator()
 
                 While buclePulsEnArbol.MoveNext()
@@ -394,9 +391,8 @@ Partial Public Class Principal
     Private Sub uicPct_Rtf_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles uicPct_Rtf.ItemClick
         Dim pliegoTecnicoS As String
         Dim procesarNodo As New ProcesarNodo
-        Dim rich As New RichTextBox
         Dim fin As Integer
-        Dim posPalabrapage As Object
+        Dim posPalabrapage As Integer
         Dim cabeceraRtf As String = ""
         Dim pieRtf As String = ""
         Dim cabeceraImpresion As String = ""
@@ -434,7 +430,7 @@ Partial Public Class Principal
         If (procesarNodo.NodosSeleccionados.Count = 0) Then
             XtraMessageBox.Show("No ha seleccionado ningún elemento del árbol de capítulos.", "Exportar documento", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Information, System.Windows.Forms.MessageBoxDefaultButton.Button1)
         Else
-            pliegoTecnicoS = (uifGeneradpc(procesarNodo.NodosSeleccionados))
+            pliegoTecnicoS = uifGeneradpc(procesarNodo.NodosSeleccionados)
             uicSaveFileDialog.Title = "Exportar el pliego de condiciones técnicas"
             uicSaveFileDialog.Filter = "Documento en formato RTF|*.rtf"
             uicSaveFileDialog.RestoreDirectory = True
@@ -468,15 +464,15 @@ Partial Public Class Principal
                         ' to the right edge. In the footer that text is the page number, \chpgn.
                         cabeceraRtf = "{\header\pard\tqr\tx9972\tqr\fs18" _
                         + cabeceraImpresion + " \tab PLIEGO DE CONDICIONES TECNICAS\par\par\par}"
-                        ' The header group goes one character before the last "}" (ChrW(&H7D)),
+                        ' The header group goes one character before the last "}",
                         ' which is inside the document group. The footer uses the same anchor
                         ' afterwards, so it lands after the header.
-                        pliegoTecnicoS = pliegoTecnicoS.Insert(pliegoTecnicoS.LastIndexOf(ChrW(&H7D)) - 1, cabeceraRtf)
+                        pliegoTecnicoS = pliegoTecnicoS.Insert(pliegoTecnicoS.LastIndexOf("}"c) - 1, cabeceraRtf)
                     End If
                     If My.MySettings.Default.PieDePagina.Length > 0 Then
                         pieRtf = "{\footer \pard\tx9972\tqr \par\fs18 " _
                         + piePaginaImpresion + " \tab\chpgn \par}"
-                        pliegoTecnicoS = pliegoTecnicoS.Insert(pliegoTecnicoS.LastIndexOf(ChrW(&H7D)) - 1, pieRtf)
+                        pliegoTecnicoS = pliegoTecnicoS.Insert(pliegoTecnicoS.LastIndexOf("}"c) - 1, pieRtf)
                     End If
                     ' Only the first page break survives. Every "\page" becomes "\par", and then
                     ' the four characters of "\par" at the first recorded position are swapped

@@ -92,10 +92,10 @@ Partial Public Class Principal
                     ' RTF margins are in twips, 567 per centimetre. For example, 2.5 cm gives
                     ' 1417.5, which Convert.ToInt32 rounds to 1418.
                     cadMargenes = "\margl" _
-                                & Convert.ToInt32((My.Settings.MargenIzquierdo * 567)) _
-                                & "\margr" & Convert.ToInt32((My.Settings.MargenDerecho * 567)) _
-                                & "\margb" & Convert.ToInt32((My.Settings.MargenInferior * 567)) _
-                                & "\margt" & Convert.ToInt32((My.Settings.MargenSuperior * 567))
+                                & Convert.ToInt32(My.Settings.MargenIzquierdo * 567) _
+                                & "\margr" & Convert.ToInt32(My.Settings.MargenDerecho * 567) _
+                                & "\margb" & Convert.ToInt32(My.Settings.MargenInferior * 567) _
+                                & "\margt" & Convert.ToInt32(My.Settings.MargenSuperior * 567)
                     pliegoSeguridadS = uicPliegoSeguridadRichTextBox.Rtf.Substring(0, fin + 2) & cadMargenes & uicPliegoSeguridadRichTextBox.Rtf.Substring(fin + 2)
                 End If
 
@@ -198,8 +198,6 @@ Partial Public Class Principal
     ''' returned if that save dialog is then cancelled.
     ''' </summary>
     Private Function uifGuardarTrabajo() As DialogResult
-        uifGuardarTrabajo = DialogResult.None
-
         uifGuardarTrabajo = XtraMessageBox.Show("No ha guardado el trabajo actual, ¿desea guardarlo ahora?", "Documento actual sin guardar", _
                                                 MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button3)
         If uifGuardarTrabajo = DialogResult.Yes Then
@@ -428,7 +426,6 @@ Partial Public Class Principal
        ) As Boolean
         Dim bAns As Boolean = False
         Dim objWriter As StreamWriter
-        Dim nombreDel As String = ""
         Try
 
             objWriter = New StreamWriter(FullPath)
@@ -456,7 +453,6 @@ Partial Public Class Principal
 
         Dim composite As New DevExpress.XtraPrintingLinks.CompositeLink()
         composite.PaperKind = Printing.PaperKind.A4
-        Dim b As New RichTextBox
         Dim i As Integer
         Dim NewpageLink As New DevExpress.XtraPrinting.Link()
         AddHandler NewpageLink.CreateDetailArea, AddressOf NewpageLink_CreateDetailArea
@@ -466,7 +462,7 @@ Partial Public Class Principal
 
 
         ' Split the string.
-        Dim pageTexts() As [String] = Split(rtfText, page_separator, -1, CompareMethod.Text)
+        Dim pageTexts() As String = Split(rtfText, page_separator, -1, CompareMethod.Text)
 
 
         'inserto la negrita al comienzo de cada página
@@ -489,10 +485,8 @@ Partial Public Class Principal
 
 
         Dim Link1 As New RichTextBoxLink()
-        Link1 = New RichTextBoxLink()
-        b = New RichTextBox
 
-        Link1.RichTextBox = b
+        Link1.RichTextBox = New RichTextBox
         Link1.RichTextBox.SelectedRtf = cab & pageTexts(0)
         composite.Links.Add(Link1)
         ' The page-break link follows only the first piece.
@@ -500,8 +494,7 @@ Partial Public Class Principal
         For i = 1 To pageTexts.GetUpperBound(0)
 
             Link1 = New RichTextBoxLink()
-            b = New RichTextBox
-            Link1.RichTextBox = b
+            Link1.RichTextBox = New RichTextBox
             Link1.RichTextBox.SelectedRtf = cab & pageTexts(i)
             composite.Links.Add(Link1)
         Next
@@ -535,10 +528,10 @@ Partial Public Class Principal
         Me.Text = PreviewTitle
 
         ' Margins are in hundredths of an inch. For example, 2.5 cm gives 98.4, stored as 98.
-        composite.Margins.Bottom = Convert.ToDouble((My.Settings.MargenInferior * 100)) / 2.54
-        composite.Margins.Left = Convert.ToDouble((My.Settings.MargenIzquierdo * 100)) / 2.54
-        composite.Margins.Right = Convert.ToDouble((My.Settings.MargenDerecho * 100)) / 2.54
-        composite.Margins.Top = Convert.ToDouble((My.Settings.MargenSuperior * 100)) / 2.54
+        composite.Margins.Bottom = My.Settings.MargenInferior * 100 / 2.54
+        composite.Margins.Left = My.Settings.MargenIzquierdo * 100 / 2.54
+        composite.Margins.Right = My.Settings.MargenDerecho * 100 / 2.54
+        composite.Margins.Top = My.Settings.MargenSuperior * 100 / 2.54
         'Comenzamos a generar
         PrintingSystem.Links(0).CreateDocument()
 

@@ -137,13 +137,11 @@ Partial Public Class Principal
         Dim indiceToc As New RichTextBox
         indiceToc.Font = New Font("Arial", 14.25!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
         Me.Cursor = Cursors.WaitCursor
-        Dim nvl As Integer = -1
         numeracion = ""
         PliegoCT.Rtf = ""
         PliegoSeguridad.Rtf = ""
         uicPliegoTecnicoRichTextBox.Text = ""
         uicPliegoSeguridadRichTextBox.Text = ""
-        numeracion = nvl.ToString
         ' Ten counters, one for each tree level from 0 to 9. A selected node deeper than level 9
         ' would index past the array.
         Dim vrNumeracion(9) As Integer
@@ -184,9 +182,6 @@ Partial Public Class Principal
                         numeracion = "        " & numeracion
                     End If
                 Next
-                'Buscamos el capitulo al que pertenece el item activo
-                Dim dtr As DataRowView
-                dtr = TreeList1.GetDataRecordByNode(NodoSeleccionado)
                 If NodoSeleccionado("GaltedorBC3").ToString.StartsWith("D") Then
                     ' Level-0 entries have no dot and get three leading spaces. Entries whose code
                     ' does not start with D are listed by description alone after a blank line,
@@ -219,9 +214,7 @@ Partial Public Class Principal
                 PliegoSeguridad.SelectedRtf = indiceToc.Rtf
             End If
         Next
-        pos = PliegoCT.Rtf.LastIndexOf("\pard")
         uicPliegoTecnicoRichTextBox.SelectedRtf = PliegoCT.Rtf
-        pos = PliegoSeguridad.Rtf.LastIndexOf("\pard")
         uicPliegoSeguridadRichTextBox.SelectedRtf = PliegoSeguridad.Rtf
         'Desde V6.0 el documento se dejara con un solo estilo, variando el aspecto por los tipos de letras
         indiceToc.Font = New Font("Arial", 14.25!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
@@ -230,7 +223,6 @@ Partial Public Class Principal
         Array.Clear(vrNumeracion, 0, vrNumeracion.Length)
         'Limpio el titulo de apartado
         indiceToc.Clear()
-        Dim EsElPrimero As Boolean = False
         'para cada nodo del arbol seleccionado en el checklist
         For Each NodoSeleccionado As TreeListNode In NodosSeleccionados
             'Numeración de apartados
@@ -305,8 +297,8 @@ Partial Public Class Principal
                 (NodoSeleccionado("ApDescripcion").ToString = "D00-1" Or _
                  NodoSeleccionado("ApDescripcion").ToString = "Parte_II" Or _
                  NodoSeleccionado("ApDescripcion").ToString = "Normativa") Then
-                    If My.Computer.FileSystem.FileExists(rutaDatos & NodoSeleccionado("ApDescripcion").ToString & ".rtf".Trim) Then
-                        ApartadoCT.LoadFile(rutaDatos & NodoSeleccionado("ApDescripcion").ToString & ".rtf".Trim)
+                    If My.Computer.FileSystem.FileExists(rutaDatos & NodoSeleccionado("ApDescripcion").ToString & ".rtf") Then
+                        ApartadoCT.LoadFile(rutaDatos & NodoSeleccionado("ApDescripcion").ToString & ".rtf")
                         ' Strips the \li-96 left-indent control word from every loaded part before
                         ' insertion.
                         ApartadoCT.Rtf = ApartadoCT.Rtf.Replace("\li-96", "")
@@ -328,8 +320,8 @@ Partial Public Class Principal
                     TituloApartado.Text = ""
                 Else
                     If NodoSeleccionado("ApDescripcion").ToString.Trim.Length > 0 And uicDescripcionCheck.Checked Then
-                        If My.Computer.FileSystem.FileExists(rutaDatos & NodoSeleccionado("ApDescripcion").ToString & ".rtf".Trim) Then
-                            ApartadoCT.LoadFile(rutaDatos & NodoSeleccionado("ApDescripcion").ToString & ".rtf".Trim)
+                        If My.Computer.FileSystem.FileExists(rutaDatos & NodoSeleccionado("ApDescripcion").ToString & ".rtf") Then
+                            ApartadoCT.LoadFile(rutaDatos & NodoSeleccionado("ApDescripcion").ToString & ".rtf")
                             ApartadoCT.Rtf = ApartadoCT.Rtf.Replace("\li-96", "")
                             ApartadoCT.SelectAll()
                             If Not NodoSeleccionado.Id = 0 Then
@@ -349,8 +341,8 @@ Partial Public Class Principal
                 ' Technical parts follow in a fixed order, each with its own subtitle:
                 ' description, products, execution, verification.
                 If NodoSeleccionado("ApProductos").ToString.Trim.Length > 0 And uicProductosCheck.Checked Then
-                    If My.Computer.FileSystem.FileExists(rutaDatos & NodoSeleccionado("ApProductos").ToString & ".rtf".Trim) Then
-                        ApartadoCT.LoadFile(rutaDatos & NodoSeleccionado("ApProductos").ToString & ".rtf".Trim)
+                    If My.Computer.FileSystem.FileExists(rutaDatos & NodoSeleccionado("ApProductos").ToString & ".rtf") Then
+                        ApartadoCT.LoadFile(rutaDatos & NodoSeleccionado("ApProductos").ToString & ".rtf")
                         ApartadoCT.Rtf = ApartadoCT.Rtf.Replace("\li-96", "")
                         ApartadoCT.SelectAll()
                         TituloApartado.Text = vbCrLf & "Prescripciones sobre los productos"
@@ -363,8 +355,8 @@ Partial Public Class Principal
                     TituloApartado.Text = ""
                 End If
                 If NodoSeleccionado("ApEjecucion").ToString.Trim.Length > 0 And uicEjecucionCheck.Checked Then
-                    If My.Computer.FileSystem.FileExists(rutaDatos & NodoSeleccionado("ApEjecucion").ToString & ".rtf".Trim) Then
-                        ApartadoCT.LoadFile(rutaDatos & NodoSeleccionado("ApEjecucion").ToString & ".rtf".Trim)
+                    If My.Computer.FileSystem.FileExists(rutaDatos & NodoSeleccionado("ApEjecucion").ToString & ".rtf") Then
+                        ApartadoCT.LoadFile(rutaDatos & NodoSeleccionado("ApEjecucion").ToString & ".rtf")
                         ApartadoCT.Rtf = ApartadoCT.Rtf.Replace("\li-96", "")
                         ApartadoCT.SelectAll()
                         TituloApartado.Text = vbCrLf & "Prescripciones en cuanto a la ejecución por unidades de obra"
@@ -377,8 +369,8 @@ Partial Public Class Principal
                     TituloApartado.Text = ""
                 End If
                 If NodoSeleccionado("ApVerificacion").ToString.Trim.Length > 0 And uicVerificacionCheck.Checked Then
-                    If My.Computer.FileSystem.FileExists(rutaDatos & NodoSeleccionado("ApVerificacion").ToString & ".rtf".Trim) Then
-                        ApartadoCT.LoadFile(rutaDatos & NodoSeleccionado("ApVerificacion").ToString & ".rtf".Trim)
+                    If My.Computer.FileSystem.FileExists(rutaDatos & NodoSeleccionado("ApVerificacion").ToString & ".rtf") Then
+                        ApartadoCT.LoadFile(rutaDatos & NodoSeleccionado("ApVerificacion").ToString & ".rtf")
                         ApartadoCT.Rtf = ApartadoCT.Rtf.Replace("\li-96", "")
                         ApartadoCT.SelectAll()
                         TituloApartado.Text = vbCrLf & "Prescripciones sobre verificaciones en el edificio terminado"
@@ -394,9 +386,9 @@ Partial Public Class Principal
             If NodoSeleccionado("GaltedorBC3").ToString.StartsWith("D") Or _
                 NodoSeleccionado("GaltedorBC3").ToString.StartsWith("S") Then
                 If NodoSeleccionado("ApSeguridad").ToString.Trim.Length > 0 And uicSeguridadCheck.Checked Then
-                    If My.Computer.FileSystem.FileExists(rutaDatos & NodoSeleccionado("ApSeguridad").ToString & ".rtf".Trim) Then
+                    If My.Computer.FileSystem.FileExists(rutaDatos & NodoSeleccionado("ApSeguridad").ToString & ".rtf") Then
                         ApartadoCT.Clear()
-                        ApartadoCT.LoadFile(rutaDatos & NodoSeleccionado("ApSeguridad").ToString & ".rtf".Trim)
+                        ApartadoCT.LoadFile(rutaDatos & NodoSeleccionado("ApSeguridad").ToString & ".rtf")
                         ApartadoCT.Rtf = ApartadoCT.Rtf.Replace("\li-96", "")
                         ApartadoCT.SelectAll()
                         ' TituloApartado is always empty here, since every branch that sets it

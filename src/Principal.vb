@@ -110,7 +110,7 @@ Partial Public Class Principal
     Private Function GetCheckState(obj As Object) As CheckState
         ' The check state lives in Tag as a CheckState value. A node with no Tag counts as
         ' Unchecked.
-        If obj IsNot Nothing Then Return CType(CInt(obj), CheckState)
+        If obj IsNot Nothing Then Return CType(obj, CheckState)
         Return CheckState.Unchecked
     End Function
     Private Sub SetCheckedChildNodes(node As DevExpress.XtraTreeList.Nodes.TreeListNode, check As CheckState)

@@ -294,10 +294,6 @@ Namespace DevExpress.XtraTreeList
             Return AllNodes().FirstOrDefault(Function(n) Equals(n(fieldName), value))
         End Function
 
-        Public Function GetDataRecordByNode(node As TreeListNode) As Object
-            Return node.Row
-        End Function
-
         Public Function CalcHitInfo(pt As Point) As TreeListHitInfo
             Dim info As New TreeListHitInfo
             Dim rows = VisibleRows()
