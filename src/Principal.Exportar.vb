@@ -208,7 +208,6 @@ Partial Public Class Principal
     Private Sub LeerRemesa(ByVal Path As String, ByVal t As Encoding)
 
 
-        Dim lstRegistros As New List(Of String)
         Dim uRegistro As String = ""
         Dim classECfa As Double
         Dim Lineas As Integer
